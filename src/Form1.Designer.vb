@@ -38,6 +38,7 @@ Partial Class Form1
         'OpenFileDialog1
         '
         Me.OpenFileDialog1.Filter = "PNG-Dateien|*.png"
+        Me.OpenFileDialog1.RestoreDirectory = True
         '
         'Button1
         '
@@ -112,6 +113,7 @@ Partial Class Form1
         '
         Me.SaveFileDialog1.DefaultExt = "PDA.tar"
         Me.SaveFileDialog1.OverwritePrompt = False
+        Me.SaveFileDialog1.RestoreDirectory = True
         '
         'Form1
         '

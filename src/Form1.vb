@@ -3,7 +3,7 @@ Public Class Form1
     Private fehler As Boolean = False
     Private picpath As String
     Private tarpath As String
-    Private Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Long)
+    Private Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
 
 
     Private Sub open_file()
@@ -19,6 +19,7 @@ Public Class Form1
                 MessageBox.Show("Das Bild hat die falschen Abmessungen. Die Größe muss 480 x 320 Pixel betragen. Dein Bild hat " & Image1.Height & " x " & Image1.Width & " Pixel")
                 fehler = True
             End If
+            Image1.Dispose()
 
             If fehler = False Then
                 Dim filesize As Integer
@@ -89,23 +90,23 @@ Public Class Form1
                 My.Computer.FileSystem.DeleteFile(".\logo_python.tar")
             End If
 
-            ' The save dialog does not prompt on overwrite, and MoveFile fails if the target
-            ' exists, so any existing file there is removed first.
-            If My.Computer.FileSystem.FileExists(tarpath) Then
-                My.Computer.FileSystem.DeleteFile(tarpath)
-            End If
-
             ' Relative paths resolve against the current working directory, where mytar.exe
             ' expects logo.png.
             My.Computer.FileSystem.CopyFile(picpath, ".\logo.png")
 
-            Shell((".\mytar.exe"))
+            Shell((".\mytar.exe"), AppWinStyle.MinimizedFocus, True)
 
-            ' Shell returns without waiting for mytar.exe, so this fixed pause must outlast its
-            ' run before the archive is moved below.
+            ' Shell waits until mytar.exe has ended; this fixed pause follows before the archive
+            ' is moved below.
             Call Sleep(2000)
 
             My.Computer.FileSystem.DeleteFile(".\logo.png")
+
+            ' The save dialog does not prompt on overwrite, and MoveFile fails if the target
+            ' exists, so any existing file there is removed, but only once the archive is made.
+            If My.Computer.FileSystem.FileExists(tarpath) And My.Computer.FileSystem.FileExists(".\logo_python.tar") Then
+                My.Computer.FileSystem.DeleteFile(tarpath)
+            End If
 
             My.Computer.FileSystem.MoveFile(".\logo_python.tar", tarpath)
 

@@ -117,6 +117,21 @@ Public Class Form1Tests
         Dim size = Convert.ToInt32(Text.Encoding.ASCII.GetString(tar, 124, 11), 8)
         Assert.Equal(File.ReadAllBytes(image), tar.Skip(512).Take(size).ToArray())
         Assert.False(File.Exists("logo.png") OrElse File.Exists("logo_python.tar"))
+
+        ' A tool that writes no archive leaves the file at the path as it was; a slow one is waited for.
+        Tool("exit 1")
+        Assert.ThrowsAny(Of IOException)(Function() Click(form.Button3))
+        Assert.Equal(tar, File.ReadAllBytes(target))
+        Tool("sleep 3; exec tar -cf logo_python.tar logo.png")
+        Assert.Equal("OK", Click(form.Button3, "OK"))
+        Assert.Equal(File.ReadAllBytes(image), File.ReadAllBytes(target).Skip(512).Take(size).ToArray())
+    End Sub
+
+    ' A mytar.exe of the test's own, which Start runs from the test's folder.
+    Private Sub Tool(script As String)
+        File.WriteAllText(Path.Combine(folder, "mytar.exe"), "#!/bin/sh" & vbLf & script & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(folder, "mytar.exe")).WaitForExit()
+        Environment.CurrentDirectory = folder
     End Sub
 
     <Fact>
