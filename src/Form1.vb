@@ -94,7 +94,7 @@ Public Class Form1
             ' expects logo.png.
             My.Computer.FileSystem.CopyFile(picpath, ".\logo.png")
 
-            Shell((".\mytar.exe"), AppWinStyle.MinimizedFocus, True)
+            Shell(".\mytar.exe", AppWinStyle.MinimizedFocus, True)
 
             ' Shell waits until mytar.exe has ended; this fixed pause follows before the archive
             ' is moved below.
